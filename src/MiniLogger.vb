@@ -113,7 +113,7 @@ Public Class MiniLogger
 
 	Private Sub checkData()
 		Try
-			Dim data As New FileInfo(dataPath & "MiniLogger_data.mdb")
+			Dim data As New FileInfo(dataPath & "MiniLogger_Data.mdb")
 			If data.Exists = False Then
 				System.Diagnostics.Process.Start("MiniLogger Configuration.exe")
 				Me.Close()
