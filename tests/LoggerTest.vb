@@ -34,7 +34,7 @@ Public MustInherit Class LoggerTest
 
 	' Makes the data file with the configuration program, one data point a "name;DPT;address;unit",
 	' then starts the window.
-	Protected Function Start(ParamArray points() As String) As Global.MiniLogger.MiniLogger
+	Protected Sub Start(ParamArray points() As String)
 		If points.Length > 0 Then
 			Process.Start("MiniLogger Configuration.exe", """" & String.Join(""" """, points) & """").WaitForExit()
 		End If
@@ -42,8 +42,7 @@ Public MustInherit Class LoggerTest
 		closeButton = Ctl("B_close")
 		logger.Show()
 		Application.DoEvents()
-		Return logger
-	End Function
+	End Sub
 
 	Protected Function Ctl(ByVal name As String) As Control
 		Return logger.Controls.Find(name, True)(0)
