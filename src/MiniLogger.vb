@@ -52,9 +52,10 @@ Public Class MiniLogger
 		' Runs before the database is opened; if the data file is missing, the configuration
 		' program is started instead.
 		checkData()
+		If Me.IsDisposed Then Exit Sub							'Closed: the load stops here
 			
 		vName = New ArrayList: vAdress = New ArrayList: vDPT = New ArrayList: vUnit = New ArrayList
-		buffer = New ArrayList: rows = New ArrayList
+		buffer = ArrayList.Synchronized(New ArrayList): rows = New ArrayList
 			
 		Try
 			'open database
@@ -65,6 +66,7 @@ Public Class MiniLogger
 		Catch ex As Exception
 			MsgBox("Error opening database. Application will close!" & vbNewLine & "Inner exception: " & ex.Message)
 			Me.Close()
+			Exit Sub
 		End Try
 
 		' Language text is loaded only after the database step; until then every langMain
@@ -100,6 +102,7 @@ Public Class MiniLogger
 				End If
 
 				pushTimer = New System.Timers.Timer
+				pushTimer.SynchronizingObject = Me							'Elapsed runs on the window's thread
 				AddHandler pushTimer.Elapsed, AddressOf PushTimerElapsed
 				' Each tick moves at most one buffer entry, so a burst of readings appears at
 				' one line per second.
@@ -216,18 +219,19 @@ Public Class MiniLogger
 
 			' The name carries only the date and the writer appends, so a second export on the
 			' same day adds the header and all rows again.
-			Dim fil As New StreamWriter(appPath & "Data\" & "Log data-" & Now.Date() & ".csv", True)
+			Using fil As New StreamWriter(appPath & "Data\" & "Log data-" & Now.ToString("yyyy-MM-dd") & ".csv", True)
    			
    			' Sorting by m_ID writes the rows in insertion order.
    			exTable = sql.getTable("SELECT logDate, logTime, logObject, logValue, logUnit FROM loggerData ORDER BY m_ID ASC")
 
-			fil.WriteLine("Log date;Log time;Value name;DPT type;Address;Value")
+			fil.WriteLine("Log date;Log time;Value name;DPT type;Address;Value;Unit")
    			For Each rubrik As String() In exTable
    				fil.WriteLine(rubrik(0) & ";" & rubrik(1) & ";" & rubrik(2) & ";" & rubrik(3)  & ";" & rubrik(4))
    			Next
    			fil.Flush
    			fil.Close
-   			MsgBox("Data has been exported to file:" & vbNewLine & appPath & "Data\" & "Log data-" & Now.Date() & ".csv")    		
+			End Using
+   			MsgBox("Data has been exported to file:" & vbNewLine & appPath & "Data\" & "Log data-" & Now.ToString("yyyy-MM-dd") & ".csv")    		
    		Catch exc As Exception
    			MsgBox("Error exporting data to file")
    		End Try
@@ -264,7 +268,7 @@ Public Class MiniLogger
 		Try
 			' The file name comes from the Lang setting, e.g. "Svenska" gives
 			' "Lang_Svenska.tbx".
-			Dim file = New StreamReader("Lang_" & My.Settings.Lang & ".tbx")	'Open language file
+			Using file = New StreamReader("Lang_" & My.Settings.Lang & ".tbx")	'Open language file
 			Dim line As String = ""										'Temporary variables
 			Dim tmp() As String
 
@@ -300,6 +304,7 @@ Public Class MiniLogger
 				End If
 			Loop While line IsNot Nothing									'Will loop until file is empty
 			file.Close()													'Close file reader
+			End Using
 		Catch exc As Exception												'if error
 			MsgBox("FileNotFound: Lang_" & My.Settings.Lang & ".tbx!" & vbNewLine & "Program will close!")
 			Me.Close()												

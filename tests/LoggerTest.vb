@@ -20,7 +20,7 @@ Public MustInherit Class LoggerTest
 	Private ReadOnly oldTitel As String = settings.Titel
 	Protected ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
 	Protected logger As Global.MiniLogger.MiniLogger
-	Protected closeButton As Control
+	Protected closeButton, log As Control
 	Private closer As Timer
 
 	Protected Sub New()
@@ -30,6 +30,7 @@ Public MustInherit Class LoggerTest
 		Next
 		Directory.SetCurrentDirectory(folder)
 		settings.Lang = "Svenska"
+		Control.CheckForIllegalCrossThreadCalls = True				'a control set off its own thread throws
 	End Sub
 
 	' Makes the data file with the configuration program, one data point a "name;DPT;address;unit",
@@ -39,7 +40,7 @@ Public MustInherit Class LoggerTest
 			Process.Start("MiniLogger Configuration.exe", """" & String.Join(""" """, points) & """").WaitForExit()
 		End If
 		logger = New Global.MiniLogger.MiniLogger
-		closeButton = Ctl("B_close")
+		closeButton = Ctl("B_close") : log = Ctl("T_log")
 		logger.Show()
 		Application.DoEvents()
 	End Sub

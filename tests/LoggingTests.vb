@@ -28,11 +28,14 @@ Public Class LoggingTests
 		Send("15/7/1 0C1A")
 		Assert.True(WaitFor(Function() LoggedRows().Count = 1))
 		CloseMessageBoxes()
+		Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+		Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")	'short date with slashes
 		Raise(Ctl("B_export"), "OnClick", EventArgs.Empty)
+		Threading.Thread.CurrentThread.CurrentCulture = culture
 		' Under Mono the path's backslash is part of the file name, in the current folder.
 		Dim lines() As String = File.ReadAllLines("Data\Log data-" & Today.ToString("yyyy-MM-dd") & ".csv")
 		Assert.Equal(2, lines.Length)
-		Assert.Equal("Log date;Log time;Value name;DPT type;Address;Value", lines(0))
+		Assert.Equal("Log date;Log time;Value name;DPT type;Address;Value;Unit", lines(0))
 		Assert.Matches("^\d{4}-\d\d-\d\d;\d\d\.\d\d:\d\d:\d+;Temperatur;9\.001;15/7/1;21;°C$", lines(1))
 	End Sub
 
@@ -42,7 +45,15 @@ Public Class LoggingTests
 		Start()
 		Assert.True(WaitFor(Function() File.Exists("MiniLogger_Data.mdb")))
 		Assert.True(logger.IsDisposed)
-		' Under Mono the load goes on after the window closed and opens the gateway: free it.
-		Raise(closeButton, "OnClick", EventArgs.Empty)
+		Assert.Equal("", log.Text)						'the load stopped: no gateway
+	End Sub
+
+	<Fact>
+	Public Sub StartWithDataFileThatFailsToOpenShowsErrorAndStops()
+		File.WriteAllText("MiniLogger_Data.mdb", "")					'no tables
+		CloseMessageBoxes()
+		Start()
+		Assert.True(logger.IsDisposed)
+		Assert.Equal("", log.Text)
 	End Sub
 End Class
