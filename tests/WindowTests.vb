@@ -13,9 +13,8 @@ Public Class WindowTests
 		Assert.Equal(Global.MiniLogger.My.MySettings.Default.Titel, Ctl("T_titel").Text)
 		Assert.Equal("MiniLogger för KNX", Ctl("T_progName").Text)
 		Assert.Equal("2 datapunkter", Ctl("L_antal").Text)
-		Dim log As String = Ctl("T_log").Text
 		For Each message In {"Startad ", "Uppdaterar vy...", "Vy klar!", "Startar gateway...", "Gateway klar!", "Ansluten till KNX (demo)", "Endast adress 15/7/1 för 5 min"}
-			Assert.Contains(message, log)
+			Assert.Contains(message, log.Text)
 		Next
 		Assert.Equal("Ansluten till KNX (demo)", Ctl("T_status").Text)
 	End Sub
@@ -24,9 +23,9 @@ Public Class WindowTests
 	Public Sub StatusLineShowsAndHidesTheLog()
 		Start("Temperatur;9.001;15/7/1;°C")
 		Raise(Ctl("T_status"), "OnClick", EventArgs.Empty)
-		Assert.True(Ctl("T_log").Visible)
+		Assert.True(log.Visible)
 		Raise(Ctl("T_status"), "OnClick", EventArgs.Empty)
-		Assert.False(Ctl("T_log").Visible)
+		Assert.False(log.Visible)
 	End Sub
 
 	<Fact>
