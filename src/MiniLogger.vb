@@ -246,7 +246,7 @@ Public Class MiniLogger
 			Dim dbInput As ArrayList = sql.getTable("SELECT valName, valDPT, valAddress, valUnit FROM loggerObject")
 			For Each rad As String() In dbInput
 				vName.Add(rad(0))	
-				vdpt.Add(rad(1))
+				vDPT.Add(rad(1))
 				vAdress.Add(rad(2))
 				vUnit.Add(rad(3))			
 			Next
@@ -335,12 +335,12 @@ Public Class MiniLogger
 
 	Private Sub addLog(ByVal text As String, ByVal stat As Boolean)			'Function for handling prompt
 		If stat = True Then T_status.Text = text									'If statusmesssage then show it in statusbar
-		T_log.AppendText(text & vbNewline)											'Insert message in log
+		T_log.AppendText(text & vbNewLine)											'Insert message in log
 	End Sub
 
 	Private Sub settingChange(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
 		' Removed first so reopening the dialog never registers this handler twice.
-		RemoveHandler mcS.FormClosed, AddressOf SettingChange
+		RemoveHandler mcS.FormClosed, AddressOf settingChange
 
 		' Reloaded so a changed language setting takes effect without a restart.
 		getLangSettings()											'Get setting language
@@ -350,7 +350,7 @@ Public Class MiniLogger
 	End Sub
 
 	Private Sub omClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
-		RemoveHandler mcO.FormClosed, AddressOf OmClosed
+		RemoveHandler mcO.FormClosed, AddressOf omClosed
 		Me.Enabled = True
 	End Sub
 
@@ -364,7 +364,7 @@ Public Class MiniLogger
 	'
 	Private Sub SettingClick (ByVal eventSender As System.Object,  ByVal eventArgs As System.EventArgs) Handles B_setting.Click
 		mcS = New MLSetting									'Creates a form
-		AddHandler mcS.FormClosed, AddressOf SettingChange
+		AddHandler mcS.FormClosed, AddressOf settingChange
 		' Kept disabled until settingChange runs when the dialog closes.
 		Me.Enabled = False										'Disable window
 		mcS.start(langSetting)									'Start the setting form
@@ -372,7 +372,7 @@ Public Class MiniLogger
 
 	Private Sub OmClick (ByVal eventSender As System.Object,  ByVal eventArgs As System.EventArgs) Handles B_om.Click
 		mcO = New MLOm										'Creates a form
-		AddHandler mcO.FormClosed, AddressOf OmClosed
+		AddHandler mcO.FormClosed, AddressOf omClosed
 		Me.Enabled = False										'Disable window
 		mcO.Show()												'Start the setting form
 	End Sub
