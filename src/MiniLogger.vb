@@ -225,8 +225,8 @@ Public Class MiniLogger
    			exTable = sql.getTable("SELECT logDate, logTime, logObject, logValue, logUnit FROM loggerData ORDER BY m_ID ASC")
 
 			fil.WriteLine("Log date;Log time;Value name;DPT type;Address;Value;Unit")
-   			For Each rubrik As String() In exTable
-   				fil.WriteLine(rubrik(0) & ";" & rubrik(1) & ";" & rubrik(2) & ";" & rubrik(3)  & ";" & rubrik(4))
+   			For Each rad As String() In exTable
+   				fil.WriteLine(rad(0) & ";" & rad(1) & ";" & rad(2) & ";" & rad(3)  & ";" & rad(4))
    			Next
    			fil.Flush
    			fil.Close
@@ -441,7 +441,7 @@ Public Class MiniLogger
 	End Sub
 
 	''Generic functions for export button....
-	Private Sub B_sparaClick (ByVal eventSender As System.Object,  ByVal eventArgs As System.EventArgs) Handles B_export.Click
+	Private Sub ExportClick (ByVal eventSender As System.Object,  ByVal eventArgs As System.EventArgs) Handles B_export.Click
 		' The cast holds because this handler is attached only to B_export, which is a Label.
 		Dim labData As Label = CType(eventSender, Label)
 		labData.Image = My.Resources.Knapp80_over
