@@ -171,7 +171,7 @@ Public Class MiniLogger
 	Private Sub PushTimerElapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs)	'A timer for handling events
 		If buffer.Count > 0 Then
 			Try
-				Dim tmpTimestring As String = "", tmp As String, val() As String					'Temporary arrays and strings
+				Dim tmpTimestring As String = "", val() As String					'Temporary arrays and strings
 				Dim value As String = ""																		'Value to insert
 
 				' Newest reading goes first; with 13 rows, RemoveRange(12, 1) drops the oldest
@@ -184,10 +184,9 @@ Public Class MiniLogger
 
 				' Both labels are rebuilt from the same rows in the same order, so time and
 				' value lines stay aligned.
-				For Each line In rows											'Save every line in rows to the tempstrings
-					tmp = line
+				For Each line As String In rows								'Save every line in rows to the tempstrings
 
-					val = tmp.Split("|")										'Split the bufferentry
+					val = line.Split("|")										'Split the bufferentry
 					tmpTimestring += val(0) & vbNewLine
 					value += val(1) & vbNewLine
 				Next
@@ -215,7 +214,7 @@ Public Class MiniLogger
 
 	Private Sub exporteraData()
 		Try
-			Dim exTable As ArrayList = New ArrayList		'Arraylist for holding the data
+			Dim exTable As ArrayList						'Arraylist for holding the data
 
 			' The name carries only the date and the writer appends, so a second export on the
 			' same day adds the header and all rows again.
