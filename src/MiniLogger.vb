@@ -227,8 +227,6 @@ Public Class MiniLogger
    			For Each rad As String() In exTable
    				fil.WriteLine(rad(0) & ";" & rad(1) & ";" & rad(2) & ";" & rad(3)  & ";" & rad(4))
    			Next
-   			fil.Flush
-   			fil.Close
 			End Using
    			MsgBox("Data has been exported to file:" & vbNewLine & appPath & "Data\" & "Log data-" & Now.ToString("yyyy-MM-dd") & ".csv")    		
    		Catch exc As Exception
@@ -302,7 +300,6 @@ Public Class MiniLogger
 					End If
 				End If
 			Loop While line IsNot Nothing									'Will loop until file is empty
-			file.Close()													'Close file reader
 			End Using
 		Catch exc As Exception												'if error
 			MsgBox("FileNotFound: Lang_" & My.Settings.Lang & ".tbx!" & vbNewLine & "Program will close!")
